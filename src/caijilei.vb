@@ -1,0 +1,21 @@
+Public Class caijilei
+    Public Function gets(ByVal url As String)
+        Dim Js As Net.WebClient, StrWebUrl As Object
+        Js = New Net.WebClient
+        ' Always decoded as UTF-8, whatever charset the page declares.
+        StrWebUrl = System.Text.Encoding.UTF8.GetString(js.DownloadData(url))
+        Return StrWebUrl
+    End Function
+    Public Function duqu(ByVal url As String, ByVal kaishi As String, ByVal jieshu As String) As String
+        Dim temp As String = gets(url)
+        Dim returnstring As String = jiequ(temp, kaishi, jieshu)
+        Return returnstring
+    End Function
+    Public Function jiequ(ByVal strTemp As String, ByVal kaishi As String, ByVal jieshu As String) As String
+        Dim iStart As Integer = strTemp.IndexOf(kaishi) + Len(kaishi)
+        ' A missing end marker gives -2, so Substring throws.
+        Dim iEnd As Integer = strTemp.IndexOf(jieshu, iStart) - 1
+        ' For "<b>x</b>" with markers "<b>" and "</b>": iStart 3, iEnd 3, returns "x".
+        Return strTemp.Substring(iStart, iEnd - iStart + 1)
+    End Function
+End Class
