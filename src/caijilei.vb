@@ -2,8 +2,10 @@ Public Class caijilei
     Public Function gets(ByVal url As String)
         Dim Js As Net.WebClient, StrWebUrl As Object
         Js = New Net.WebClient
-        ' Always decoded as UTF-8, whatever charset the page declares.
-        StrWebUrl = System.Text.Encoding.UTF8.GetString(js.DownloadData(url))
+        Using Js
+            ' Always decoded as UTF-8, whatever charset the page declares.
+            StrWebUrl = System.Text.Encoding.UTF8.GetString(js.DownloadData(url))
+        End Using
         Return StrWebUrl
     End Function
     Public Function duqu(ByVal url As String, ByVal kaishi As String, ByVal jieshu As String) As String
@@ -12,6 +14,7 @@ Public Class caijilei
         Return returnstring
     End Function
     Public Function jiequ(ByVal strTemp As String, ByVal kaishi As String, ByVal jieshu As String) As String
+        If strTemp.IndexOf(kaishi) < 0 Then Throw New ArgumentOutOfRangeException("kaishi")
         Dim iStart As Integer = strTemp.IndexOf(kaishi) + Len(kaishi)
         ' A missing end marker gives -2, so Substring throws.
         Dim iEnd As Integer = strTemp.IndexOf(jieshu, iStart) - 1

@@ -18,7 +18,8 @@ Public Class caijileiTests
     End Sub
 
     <Fact>
-    Public Sub JiequThrowsWithoutEndMarker()
+    Public Sub JiequThrowsWithoutAMarker()
         Assert.Throws(Of ArgumentOutOfRangeException)(Function() New caiji.caijilei().jiequ("<b>x", "<b>", "</b>"))
+        Assert.Throws(Of ArgumentOutOfRangeException)(Function() New caiji.caijilei().jiequ("ab</b>", "<b>", "</b>"))
     End Sub
 End Class
