@@ -14,8 +14,8 @@ Public Class caijilei
         Return returnstring
     End Function
     Public Function jiequ(ByVal strTemp As String, ByVal kaishi As String, ByVal jieshu As String) As String
-        If strTemp.IndexOf(kaishi) < 0 Then Throw New ArgumentOutOfRangeException("kaishi")
         Dim iStart As Integer = strTemp.IndexOf(kaishi) + Len(kaishi)
+        If iStart < Len(kaishi) Then Throw New ArgumentOutOfRangeException("kaishi")
         ' A missing end marker gives -2, so Substring throws.
         Dim iEnd As Integer = strTemp.IndexOf(jieshu, iStart) - 1
         ' For "<b>x</b>" with markers "<b>" and "</b>": iStart 3, iEnd 3, returns "x".
