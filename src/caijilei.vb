@@ -10,8 +10,7 @@ Public Class caijilei
     End Function
     Public Function duqu(ByVal url As String, ByVal kaishi As String, ByVal jieshu As String) As String
         Dim temp As String = gets(url)
-        Dim returnstring As String = jiequ(temp, kaishi, jieshu)
-        Return returnstring
+        Return jiequ(temp, kaishi, jieshu)
     End Function
     Public Function jiequ(ByVal strTemp As String, ByVal kaishi As String, ByVal jieshu As String) As String
         Dim iStart As Integer = strTemp.IndexOf(kaishi) + Len(kaishi)
