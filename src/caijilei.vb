@@ -1,12 +1,12 @@
 Public Class caijilei
     Public Function gets(ByVal url As String)
-        Dim Js As Net.WebClient, StrWebUrl As Object
-        Js = New Net.WebClient
-        Using Js
+        Dim Client As Net.WebClient, StrHtml As Object
+        Client = New Net.WebClient
+        Using Client
             ' Always decoded as UTF-8, whatever charset the page declares.
-            StrWebUrl = System.Text.Encoding.UTF8.GetString(js.DownloadData(url))
+            StrHtml = System.Text.Encoding.UTF8.GetString(Client.DownloadData(url))
         End Using
-        Return StrWebUrl
+        Return StrHtml
     End Function
     Public Function duqu(ByVal url As String, ByVal kaishi As String, ByVal jieshu As String) As String
         Dim temp As String = gets(url)
